@@ -61,7 +61,7 @@ Public Class frmMair
     End Sub
 
     Private Sub dataGridView1_RowEnter(ByVal sender As Object, _
-        ByVal e As DataGridViewCellEventArgs) Handles DataGridView1.RowEnter
+        ByVal e As DataGridViewCellEventArgs) Handles DataGridView1.RowEnter, DataGridView1.RowLeave
         Dim dgv As DataGridView
         Dim rc(2) As Integer
         Dim tx(10) As String
