@@ -474,6 +474,7 @@ Public Class frmMair
         ' CDbl needs numeric text in both boxes.
         My.Settings._Twbi = CDbl(frmCcnd.txtTwbi.Text)
         My.Settings._Tdpi = CDbl(frmCcnd.txtTdpi.Text)
+        My.Settings.Save()
     End Sub
 
     Private Sub バージョンAToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles バージョンAToolStripMenuItem.Click
