@@ -337,7 +337,7 @@ Public Class ClsMAir
         '// Specific volume  [m3/kg]
         '//              (TK 温度 (K)  ,X Xa (kg/kg(DA))
 
-        Return (29.27 + 0.04706 * X) * TK * 0.00980665 / Patm
+        Return (29.27 + 47.06 * X) * TK * 0.00980665 / Patm
     End Function
     Function FDP_Xa(ByRef x As Double) As Double
         '//絶対湿度を与えると露点温度TDPが求められる。

@@ -516,8 +516,8 @@ Module mdlMair
                         DBK = fnMAir.FDB_WBsiHA(WBK, HA)
                     End If
                 End If
-                ' X comes from the computed DBK and the given WBK. nWB is passed as it stands.
-                X = fnMAir.FXa_DBWB(DBK, WBK, mXa, nWB)
+                ' X comes from the computed DBK and the given WBK, on ice when mWB says so.
+                X = fnMAir.FXa_DBWB(DBK, WBK, mXa, mWB)
                 RH = fnMAir.FRH_TX(DBK, X)
                 DPK = fnMAir.FDP_Xa(X)
                 If DPK <= Tdpi Then
