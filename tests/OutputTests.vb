@@ -1,0 +1,104 @@
+Imports System.Drawing.Printing
+Imports System.Reflection
+
+''' <summary>Saving, printing, the version dialog and the links, through frmMair's menus.</summary>
+Public Class OutputTests
+    ''' <summary>Runs the action on the first modal form that opens (a dialog the menu shows).</summary>
+    Private Shared Sub OnModal(action As Action(Of Form))
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               Dim dialog As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.Modal)
+                               If dialog IsNot Nothing Then
+                                   t.Stop()
+                                   action(dialog)
+                               End If
+                           End Sub
+        t.Start()
+    End Sub
+
+    Private Shared Function AllControls(parent As Control) As List(Of Control)
+        Dim found As New List(Of Control) From {parent}
+        For Each child As Control In parent.Controls
+            found.AddRange(AllControls(child))
+        Next
+        Return found
+    End Function
+
+    <Fact>
+    Public Sub ResultsAreSavedAsQuotedShiftJisCsv()
+        Dim f As frmMair = Main()
+        Dim g As DataGridView = Fresh()
+        TypeRow(g, 0, "25", "", "50")
+        Dim csv As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".csv")
+        OnModal(Sub(dialog)
+                    Dim controls As List(Of Control) = AllControls(dialog)
+                    controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = csv
+                    controls.OfType(Of Button).First(Function(c) c.Text = "Save").PerformClick()
+                End Sub)
+        f.名前を付けて保存ToolStripMenuItem.PerformClick()
+        Dim lines As String() = File.ReadAllLines(csv, Text.Encoding.GetEncoding(932))
+        Assert.Equal("""乾球温度[℃]"",""湿球温度[℃]"",""相対湿度[%]"",""絶対湿度[kg/kg(DA]"",""露点温度[℃]"",""比エンタルピ[kJ/kg(DA)]"",""比熱[kJ/kg(DA)K]"",""比容積[m^3/kg(DA)]""", lines(0))
+        Assert.Equal("""25"",""17.9"",""50"",""0.00988"",""13.9"",""50.29"",""1.023"",""0.858""", lines(1))
+        Assert.Equal(3, lines.Length)
+    End Sub
+    ''' <summary>Renders page 1 on a bitmap as PrintDocument1 would, after the menu's currentPage = 1.</summary>
+    Private Shared Function PrintPage(f As frmMair, ByRef headerInked As Boolean) As Boolean
+        GetType(frmMair).GetField("currentPage", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(f, 1)
+        Using page As New Bitmap(850, 1100), canvas As Graphics = Graphics.FromImage(page)
+            canvas.Clear(Color.White)
+            Dim e As New PrintPageEventArgs(canvas, New Rectangle(100, 100, 650, 900), New Rectangle(0, 0, 850, 1100), New PageSettings())
+            GetType(PrintDocument).GetMethod("OnPrintPage", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.PrintDocument1, {e})
+            headerInked = Enumerable.Range(0, 40 * 850).Any(Function(i) page.GetPixel(i Mod 850, i \ 850).ToArgb() <> Color.White.ToArgb())
+            Return e.HasMorePages
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub PrintDrawsTheHeadersAndSixtyRowsAPage()
+        Dim f As frmMair = Main()
+        Dim g As DataGridView = Fresh()
+        TypeRow(g, 0, "25", "", "50")
+        Dim inked As Boolean
+        Assert.False(PrintPage(f, inked))
+        Assert.True(inked)
+        g.Rows.Add(70)
+        Assert.True(PrintPage(f, inked))
+    End Sub
+
+    <Fact>
+    Public Sub VersionDialogShowsThePictureAndClosesOnOk()
+        Dim f As frmMair = Main()
+        f.バージョンAToolStripMenuItem.PerformClick()
+        Dim about As AboutMAir = MoistAir2.My.MyProject.Forms.AboutMAir
+        Assert.True(about.Visible)
+        Assert.NotNull(about.PictureBox1.Image)
+        about.Button1.PerformClick()
+        Assert.False(about.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub LinksOpenTheBrowser()
+        Dim f As frmMair = Main()
+        Dim opened As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        Dim browser As String = opened & ".sh"
+        File.WriteAllText(browser, "#!/bin/sh" & vbLf & "echo ""$1"" >> " & opened & vbLf)
+        Process.Start("chmod", "+x " & browser).WaitForExit()
+        Environment.SetEnvironmentVariable("BROWSER", browser)
+        Dim openedAfter = Function(click As Action) As String
+                              click()
+                              Dim lines As String() = {}
+                              For i As Integer = 1 To 100
+                                  If File.Exists(opened) Then lines = File.ReadAllLines(opened)
+                                  If lines.Length > 0 Then Exit For
+                                  Threading.Thread.Sleep(100)
+                              Next
+                              File.Delete(opened)
+                              Return String.Join(" ", lines)
+                          End Function
+        Assert.Equal("https://support.example/contents2/contact/contact.php", openedAfter(Sub() f.問い合わせQToolStripMenuItem.PerformClick()))
+        f.バージョンAToolStripMenuItem.PerformClick()
+        Dim about As AboutMAir = MoistAir2.My.MyProject.Forms.AboutMAir
+        Assert.Equal("https://elledor.net/", openedAfter(Sub() GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(about.lblURL, {EventArgs.Empty})))
+        about.Button1.PerformClick()
+    End Sub
+End Class
