@@ -241,6 +241,10 @@ Public Class frmMair
 
         Dim RowCountX As Integer = Me.DataGridView1.RowCount
 
+        ' Cleared first: the row left while clearing still matches its stored results, so it is
+        ' not recalculated.
+        Me.DataGridView1.Rows.Clear()
+
         ' The stored results are blanked so that later rows start without old values to compare
         ' against.
         For j As Integer = 0 To RowCountX
@@ -248,8 +252,6 @@ Public Class frmMair
                 tblData(j, i) = ""
             Next
         Next
-
-        Me.DataGridView1.Rows.Clear()
     End Sub
     Private Sub 印刷ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 印刷ToolStripMenuItem.Click
         PrintDialog1.PrinterSettings = New System.Drawing.Printing.PrinterSettings()

@@ -82,9 +82,11 @@ Public Class GridTests
         Dim g As DataGridView = Fresh()
         TypeRow(g, 0, "25", "", "50")
         TypeRow(g, 1, "20", "", "40")
+        g.CurrentCell = g.Rows(0).Cells(0)
         f.すべて選択ToolStripMenuItem.PerformClick()
         f.すべて削除DToolStripMenuItem.PerformClick()
         Assert.Equal(1, g.RowCount)
+        Assert.Equal("", tblData(0, 0))
         TypeRow(g, 0, "25", "", "50")
         Assert.Equal("17.9", Cell(g, 0, 1))
     End Sub
