@@ -41,6 +41,7 @@ Public Class OutputTests
         Assert.Equal("""25"",""17.9"",""50"",""0.00988"",""13.9"",""50.29"",""1.023"",""0.858""", lines(1))
         Assert.Equal(3, lines.Length)
     End Sub
+
     ''' <summary>Renders page 1 on a bitmap as PrintDocument1 would, after the menu's currentPage = 1.</summary>
     Private Shared Function PrintPage(f As frmMair, ByRef headerInked As Boolean) As Boolean
         GetType(frmMair).GetField("currentPage", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(f, 1)
