@@ -8,7 +8,6 @@ Public Class frmMair
 
     Private currentPage As Integer
     Private totalPage As Integer
-    Private mcal As Integer
 
     Private Sub frmMair_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
         '' 空白行

@@ -27,6 +27,10 @@ Public Class TableTests
         Assert.Equal(Color.Green, g.Rows(5).Cells(1).Style.ForeColor)
         Table("0", "10", "5", append:=True)
         Assert.Equal("0 5 10 15 20 25 30  0 5 10 ", DryBulbs(g))
+        ' Once the table is done, a row typed below it is computed without 特定点.
+        TypeRow(g, g.RowCount - 1, "25", "", "50")
+        Assert.Equal("17.9", Cell(g, g.RowCount - 2, 1))
+        Assert.Equal("0 5 10 15 20 25 30  0 5 10 25 ", DryBulbs(g))
         Tbl().btntblend.PerformClick()
         Assert.False(Tbl().Visible)
     End Sub
