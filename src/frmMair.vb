@@ -286,9 +286,9 @@ Public Class frmMair
         If (currentPage = 1) Then
             ' 行数からページ数を算出
             nRows = 60
-            totalPage = totalRow + 1
+            totalPage = totalRow
             totalPage = totalPage \ nRows
-            If (totalRow + 1) Mod nRows > 0 Then totalPage += 1
+            If totalRow Mod nRows > 0 Then totalPage += 1
         End If
         nHeader = 0
         For j As Integer = 0 To nCols - 1
@@ -376,8 +376,8 @@ Public Class frmMair
                             e.Graphics.DrawString(textHeader(j), font, Brushes.Black, mPosX, mPosY)
                         End If
                     End If
-                    mPosX = CInt(15 + ((j + 1) * nHeader))
                 End If
+                mPosX = CInt(15 + ((j + 1) * nHeader))
             Next j
         Next i
 
@@ -389,6 +389,8 @@ Public Class frmMair
             e.HasMorePages = False
         End If
         currentPage += 1
+        font.Dispose()
+        fontBold.Dispose()
 
     End Sub
 

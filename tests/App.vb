@@ -62,6 +62,19 @@ Module App
         g.CurrentCell = g.Rows(g.RowCount - 1).Cells(0)
     End Sub
 
+    ''' <summary>Runs the action on the first modal form that opens (a dialog or message box).</summary>
+    Sub OnModal(action As Action(Of Form))
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               Dim dialog As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.Modal)
+                               If dialog IsNot Nothing Then
+                                   t.Stop()
+                                   action(dialog)
+                               End If
+                           End Sub
+        t.Start()
+    End Sub
+
     Function Cell(g As DataGridView, row As Integer, col As Integer) As String
         Return Convert.ToString(g.Rows(row).Cells(col).Value)
     End Function

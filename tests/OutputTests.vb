@@ -3,19 +3,6 @@ Imports System.Reflection
 
 ''' <summary>Saving, printing, the version dialog and the links, through frmMair's menus.</summary>
 Public Class OutputTests
-    ''' <summary>Runs the action on the first modal form that opens (a dialog the menu shows).</summary>
-    Private Shared Sub OnModal(action As Action(Of Form))
-        Dim t As New Timer With {.Interval = 100}
-        AddHandler t.Tick, Sub()
-                               Dim dialog As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.Modal)
-                               If dialog IsNot Nothing Then
-                                   t.Stop()
-                                   action(dialog)
-                               End If
-                           End Sub
-        t.Start()
-    End Sub
-
     Private Shared Function AllControls(parent As Control) As List(Of Control)
         Dim found As New List(Of Control) From {parent}
         For Each child As Control In parent.Controls
@@ -42,14 +29,20 @@ Public Class OutputTests
         Assert.Equal(3, lines.Length)
     End Sub
 
-    ''' <summary>Renders page 1 on a bitmap as PrintDocument1 would, after the menu's currentPage = 1.</summary>
-    Private Shared Function PrintPage(f As frmMair, ByRef headerInked As Boolean) As Boolean
+    ''' <summary>
+    ''' Renders page 1 on a bitmap as PrintDocument1 would, after the menu's currentPage = 1, and
+    ''' gives the leftmost inked x of each text line (-1 where a line has no ink).
+    ''' </summary>
+    Private Shared Function PrintPage(f As frmMair, ByRef lineInk As Integer()) As Boolean
         GetType(frmMair).GetField("currentPage", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(f, 1)
         Using page As New Bitmap(850, 1100), canvas As Graphics = Graphics.FromImage(page)
             canvas.Clear(Color.White)
             Dim e As New PrintPageEventArgs(canvas, New Rectangle(100, 100, 650, 900), New Rectangle(0, 0, 850, 1100), New PageSettings())
             GetType(PrintDocument).GetMethod("OnPrintPage", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.PrintDocument1, {e})
-            headerInked = Enumerable.Range(0, 40 * 850).Any(Function(i) page.GetPixel(i Mod 850, i \ 850).ToArgb() <> Color.White.ToArgb())
+            Dim lineHeight As Single = New Font("ＭＳ 明朝", 10.5F).GetHeight(canvas)
+            lineInk = Enumerable.Range(1, 4).Select(Function(l) Enumerable.Range(0, 850).Cast(Of Integer?).FirstOrDefault(
+                Function(x) Enumerable.Range(CInt(l * lineHeight) + 1, CInt(lineHeight) - 2).Any(Function(y) page.GetPixel(x.Value, y).ToArgb() <> Color.White.ToArgb()))).
+                Select(Function(x) If(x, -1)).ToArray()
             Return e.HasMorePages
         End Using
     End Function
@@ -59,11 +52,14 @@ Public Class OutputTests
         Dim f As frmMair = Main()
         Dim g As DataGridView = Fresh()
         TypeRow(g, 0, "25", "", "50")
-        Dim inked As Boolean
-        Assert.False(PrintPage(f, inked))
-        Assert.True(inked)
+        TypeRow(g, 1, "", "", "50")
+        Dim lineInk As Integer() = Nothing
+        Assert.False(PrintPage(f, lineInk))
+        Assert.True(lineInk(0) >= 0)
+        ' Row 1 has only its relative humidity, which prints in the third column, not the first.
+        Assert.True(lineInk(3) > lineInk(2) + 100, String.Join(" ", lineInk))
         g.Rows.Add(70)
-        Assert.True(PrintPage(f, inked))
+        Assert.True(PrintPage(f, lineInk))
     End Sub
 
     <Fact>
