@@ -22,7 +22,7 @@ Public Class frmTbl
 
         selHindex = cmbHData.SelectedIndex
         selVindex = cmbVData.SelectedIndex
-        If selHindex = selVindex Then
+        If selHindex = selVindex Or selHindex < 0 Or selVindex < 0 Then
             MessageBox.Show("変動物性と固定物性は異なったものを選択して下さい", "入力エラー")
             Exit Sub
         End If
@@ -227,11 +227,16 @@ Public Class frmTbl
                 End If
         End Select
 
-        ' Implicit conversion to Integer rounds the quotient, so a step that does not divide the
-        ' range evenly still gives the right count: 0 to 10 with a step of 3 gives 10/3+1 = 4.33,
-        ' which becomes 4 rows (0, 3, 6, 9).
-        maxrow = Math.Abs(Vmax - Vmin) / Vinc + 1
+        ' Int drops the part of a step that does not reach the end: 0 to 10 with a step of 4
+        ' gives 3 rows (0, 4, 8). The small allowance keeps Vmax when the step divides the range
+        ' but the division falls just short of a whole number, as with 0.3 / 0.1.
+        maxrow = Int(Math.Abs(Vmax - Vmin) / Vinc + 0.000001) + 1
         addrow = frmMair.DataGridView1.Rows.Count ' 行の数を取得
+        ' tblData keeps the results of 500 rows at most, as for special points.
+        If maxrow + If(chkAdd.Checked, addrow, 0) > 500 Then
+            MessageBox.Show("行数は最大500までです。", "入力エラー")
+            Exit Sub
+        End If
         ' Appending starts writing at the current row count. Otherwise the grid is emptied first.
         If (chkAdd.Checked = True) Then
             row = addrow
@@ -295,17 +300,18 @@ Public Class frmTbl
             ' row rather than shifting later rows up.
             row = row + 1
 
-            ' The next value is taken only if it does not pass Vmax, so Vmax itself appears only
-            ' when the range is a multiple of the step. When Vmax is less than Vmin the table runs
-            ' downward. When they are equal, one row is written.
+            ' The next value is taken only if it does not pass Vmax (with the same allowance as
+            ' maxrow for the sums of a decimal step), so Vmax itself appears only when the range
+            ' is a multiple of the step. When Vmax is less than Vmin the table runs downward. When
+            ' they are equal, one row is written.
             If Vmax > Vmin Then
-                If (Vdata + Vinc) > Vmax Then
+                If (Vdata + Vinc) > Vmax + Vinc * 0.000001 Then
                     Exit Do
                 Else
                     Vdata = Vdata + Vinc
                 End If
             Else
-                If (Vdata - Vinc) < Vmax Then
+                If (Vdata - Vinc) < Vmax - Vinc * 0.000001 Then
                     Exit Do
                 Else
                     Vdata = Vdata - Vinc

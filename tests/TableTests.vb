@@ -36,9 +36,35 @@ Public Class TableTests
     End Sub
 
     <Fact>
-    Public Sub StepThatDoesNotDivideTheRangeStopsBelowTheMaximum()
+    Public Sub TableEndsAtTheLastStepWithinTheMaximum()
         Fresh()
         Assert.Equal("0 3 6 9 ", DryBulbs(Table("0", "10", "3")))
+        Assert.Equal("0 0.1 0.2 0.3 ", DryBulbs(Table("0", "0.3", "0.1")))
+        Assert.Equal("0.3 0.2 0.1 0 ", DryBulbs(Table("0.3", "0", "0.1")))
+    End Sub
+
+    ''' <summary>Presses 計算 and gives the caption of the message box it shows, which it closes.</summary>
+    Private Shared Function Refused() As String
+        Dim caption As String = Nothing
+        OnModal(Sub(box)
+                    caption = box.Text
+                    box.Close()
+                End Sub)
+        Tbl().btnCalTbl.PerformClick()
+        Return caption
+    End Function
+
+    <Fact>
+    Public Sub InputErrorsLeaveTheGridAsItWas()
+        Fresh()
+        Dim g As DataGridView = Table("0", "10", "5")
+        Tbl().cmbHData.SelectedIndex = -1
+        Assert.Equal("入力エラー", Refused())
+        Tbl().cmbHData.SelectedIndex = 2
+        Tbl().txtVmax.Text = "90"
+        Tbl().txtVinc.Text = "0.1"
+        Assert.Equal("入力エラー", Refused())
+        Assert.Equal("0 5 10 ", DryBulbs(g))
     End Sub
 
     <Fact>
