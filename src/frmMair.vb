@@ -474,9 +474,14 @@ Public Class frmMair
         Else
             My.Settings._WB = "twb"
         End If
-        ' CDbl needs numeric text in both boxes.
-        My.Settings._Twbi = CDbl(frmCcnd.txtTwbi.Text)
-        My.Settings._Tdpi = CDbl(frmCcnd.txtTdpi.Text)
+        ' CDbl needs numeric text in both boxes; otherwise nothing is saved.
+        Try
+            My.Settings._Twbi = CDbl(frmCcnd.txtTwbi.Text)
+            My.Settings._Tdpi = CDbl(frmCcnd.txtTdpi.Text)
+        Catch ex As Exception
+            MessageBox.Show("計算条件の入力値に誤りがあります", "入力エラー")
+            Exit Sub
+        End Try
         My.Settings.Save()
     End Sub
 

@@ -711,14 +711,16 @@ Module mdlMair
             mMsg = mMsg & "(断熱飽和温度)"
         End If
         Try
-            ' If the text does not parse, the previous value (initially 0 K) is kept and no
+            ' If the text does not parse, the previous value (initially 0 K) is kept and a
             ' message is shown.
             Twbi = CDbl(frmCcnd.txtTwbi.Text) + cTUnit
         Catch ex As Exception
+            MessageBox.Show("湿球の凍結温度の入力値に誤りがあります", "入力エラー")
         End Try
         Try
             Tdpi = CDbl(frmCcnd.txtTdpi.Text) + cTUnit
         Catch ex As Exception
+            MessageBox.Show("霜点になる温度の入力値に誤りがあります", "入力エラー")
         End Try
         frmMair.Text = mMsg
         frmTbl.cmbHData.Items.Clear()
