@@ -210,21 +210,24 @@ Public Class frmMair
 
         Dim RowCountX As Integer = Me.DataGridView1.RowCount
 
-        ' The current row index marks where the tblData shift starts.
-        Dim frgI As Integer = CType(Me.DataGridView1.CurrentRow, DataGridViewBand).Index
+        ' The last selected row marks where the tblData shift starts; the current row can be any
+        ' row of the selection.
+        Dim frgI As Integer = -1
+        For Each r As DataGridViewRow In Me.DataGridView1.SelectedRows
+            If r.IsNewRow = False And r.Index > frgI Then frgI = r.Index
+        Next
         Dim rnp As Integer = 0
 
         For Each r As DataGridViewRow In Me.DataGridView1.SelectedRows
+            ' rnp counts the removed rows; the new-row placeholder is not removed.
             If r.IsNewRow = False Then
                 Me.DataGridView1.Rows.Remove(r)
+                rnp += 1
             End If
-            ' rnp counts every selected row, including the new-row placeholder that is not
-            ' removed.
-            rnp += 1
         Next
         If rnp <> 0 Then
             ' Stored results move up by rnp rows so tblData indices keep matching grid rows. For
-            ' example, current row 5 with two rows deleted and 10 rows before: rows 4..8 take the
+            ' example, rows 4 and 5 deleted of 10 rows before: rows 4..8 take the
             ' values of rows 6..10.
             For j As Integer = (frgI - rnp) + 1 To ((RowCountX - rnp))
                 For i As Integer = 0 To 7

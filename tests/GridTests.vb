@@ -56,6 +56,16 @@ Public Class GridTests
         Assert.Equal("20", Cell(g, 0, 0))
         TypeRow(g, 0, "", "", "60")
         Assert.Equal({"20", "15.2", "60", "0.00873", "12", "42.27", "1.021", "0.842"}, Row(g, 0))
+        ' Two rows selected from the top, with the current row the first of them.
+        TypeRow(g, 1, "25", "", "50")
+        g.CurrentCell = g.Rows(0).Cells(0)
+        g.ClearSelection()
+        g.Rows(0).Selected = True
+        g.Rows(1).Selected = True
+        f.切り取りToolStripMenuItem.PerformClick()
+        Assert.Equal(1, g.RowCount)
+        TypeRow(g, 0, "25", "", "50")
+        Assert.Equal("17.9", Cell(g, 0, 1))
     End Sub
 
     <Fact>
