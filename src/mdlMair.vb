@@ -114,8 +114,7 @@ Module mdlMair
                 mMsg = "湿球温度"
             End Try
             If WBK <> -999 Then
-                ' Only the upper limit is tested for wet bulb here.
-                If WBK >= 363.151 Then
+                If WBK >= 363.151 Or WBK <= 232.849 Then
                     mMsg = "湿球温度は" & WBKmin - cTUnit & "～" & WBKmax - cTUnit & sTUnit & "の範囲で入力してください"
                     MessageBox.Show(mMsg, "入力エラー")
                     Exit Sub
