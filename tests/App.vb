@@ -75,6 +75,17 @@ Module App
         t.Start()
     End Sub
 
+    ''' <summary>Runs the click and gives the caption of the message box it shows, which is closed.</summary>
+    Function MessageCaption(click As Action) As String
+        Dim caption As String = Nothing
+        OnModal(Sub(box)
+                    caption = box.Text
+                    box.Close()
+                End Sub)
+        click()
+        Return caption
+    End Function
+
     Function Cell(g As DataGridView, row As Integer, col As Integer) As String
         Return Convert.ToString(g.Rows(row).Cells(col).Value)
     End Function

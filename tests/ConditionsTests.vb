@@ -36,13 +36,7 @@ Public Class ConditionsTests
         Assert.Equal({268.15, 268.15}, {saved._Twbi, saved._Tdpi})
         ' A threshold that is not a number is an input error, and nothing is saved.
         Ccnd().txtTwbi.Text = ""
-        Dim caption As String = Nothing
-        OnModal(Sub(box)
-                    caption = box.Text
-                    box.Close()
-                End Sub)
-        f.計算条件の保存ToolStripMenuItem.PerformClick()
-        Assert.Equal("入力エラー", caption)
+        Assert.Equal("入力エラー", MessageCaption(Sub() f.計算条件の保存ToolStripMenuItem.PerformClick()))
         saved.Reload()
         Assert.Equal({"K", "twb"}, {saved._Tunit, saved._WB})
     End Sub

@@ -43,27 +43,16 @@ Public Class TableTests
         Assert.Equal("0.3 0.2 0.1 0 ", DryBulbs(Table("0.3", "0", "0.1")))
     End Sub
 
-    ''' <summary>Presses 計算 and gives the caption of the message box it shows, which it closes.</summary>
-    Private Shared Function Refused() As String
-        Dim caption As String = Nothing
-        OnModal(Sub(box)
-                    caption = box.Text
-                    box.Close()
-                End Sub)
-        Tbl().btnCalTbl.PerformClick()
-        Return caption
-    End Function
-
     <Fact>
     Public Sub InputErrorsLeaveTheGridAsItWas()
         Fresh()
         Dim g As DataGridView = Table("0", "10", "5")
         Tbl().cmbHData.SelectedIndex = -1
-        Assert.Equal("入力エラー", Refused())
+        Assert.Equal("入力エラー", MessageCaption(Sub() Tbl().btnCalTbl.PerformClick()))
         Tbl().cmbHData.SelectedIndex = 2
         Tbl().txtVmax.Text = "90"
         Tbl().txtVinc.Text = "0.1"
-        Assert.Equal("入力エラー", Refused())
+        Assert.Equal("入力エラー", MessageCaption(Sub() Tbl().btnCalTbl.PerformClick()))
         Assert.Equal("0 5 10 ", DryBulbs(g))
     End Sub
 
