@@ -227,8 +227,8 @@ Public Class frmMair
         Next
         If rnp <> 0 Then
             ' Stored results move up by rnp rows so tblData indices keep matching grid rows. For
-            ' example, rows 4 and 5 deleted of 10 rows before: rows 4..8 take the
-            ' values of rows 6..10.
+            ' example, rows 4 and 5 deleted of 10 rows before: rows 4..8 take the values of rows
+            ' 6..10.
             For j As Integer = (frgI - rnp) + 1 To ((RowCountX - rnp))
                 For i As Integer = 0 To 7
                     tblData(j, i) = tblData((j + rnp), i)

@@ -40,9 +40,9 @@ Public Class OutputTests
             Dim e As New PrintPageEventArgs(canvas, New Rectangle(100, 100, 650, 900), New Rectangle(0, 0, 850, 1100), New PageSettings())
             GetType(PrintDocument).GetMethod("OnPrintPage", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.PrintDocument1, {e})
             Dim lineHeight As Single = New Font("ＭＳ 明朝", 10.5F).GetHeight(canvas)
-            lineInk = Enumerable.Range(1, 4).Select(Function(l) Enumerable.Range(0, 850).Cast(Of Integer?).FirstOrDefault(
-                Function(x) Enumerable.Range(CInt(l * lineHeight) + 1, CInt(lineHeight) - 2).Any(Function(y) page.GetPixel(x.Value, y).ToArgb() <> Color.White.ToArgb()))).
-                Select(Function(x) If(x, -1)).ToArray()
+            Dim inked = Function(x As Integer, line As Integer) Enumerable.Range(CInt((line + 1) * lineHeight) + 1, CInt(lineHeight) - 2).
+                Any(Function(y) page.GetPixel(x, y).ToArgb() <> Color.White.ToArgb())
+            lineInk = Enumerable.Range(0, 4).Select(Function(line) Enumerable.Range(0, 850).Where(Function(x) inked(x, line)).DefaultIfEmpty(-1).First()).ToArray()
             Return e.HasMorePages
         End Using
     End Function
