@@ -14,7 +14,7 @@ Public Class frmMair
         crnRow = -999
 
         '' データグリッドビューの設定初期化
-        mcal = 1
+        mCal = 1
 
         '' 前回の計算条件をセット
         '' 温度単位
@@ -61,7 +61,6 @@ Public Class frmMair
 
     Private Sub dataGridView1_RowEnter(ByVal sender As Object, _
         ByVal e As DataGridViewCellEventArgs) Handles DataGridView1.RowEnter, DataGridView1.RowLeave
-        Dim dgv As DataGridView
         Dim rc(2) As Integer
         Dim tx(10) As String
         Dim ans(10) As String
@@ -74,7 +73,7 @@ Public Class frmMair
 
         ' Only mode 1 (special points) recalculates. The table menu sets 0, and row deletion sets
         ' 2 so that the RowEnter events raised while rows are removed change nothing.
-        If mcal <> 1# Then Exit Sub
+        If mCal <> 1 Then Exit Sub
 
         reR = DataGridView1.RowCount
         ' From 500 rows on, the entered row is not calculated.
@@ -84,17 +83,16 @@ Public Class frmMair
         End If
         '' 計算する場合
         ' ファイルから読んできたデーターだとRow enter が発生してしまうので　記録件数が２行以上になったら　処理を行うようにされている
-        dgv = DirectCast(sender, DataGridView)
 
         ' 文字色を黒にセット
         Me.DataGridView1.RowsDefaultCellStyle.ForeColor = Color.Black
 
         ' データを更新
-        If reR > 1 And mcal = 1 Then
+        If reR > 1 And mCal = 1 Then
             Dim Msg As String = "OK"
             Try
                 ' CurrentRow can be Nothing; in that case nothing is calculated.
-                flgI = CType(DataGridView1.CurrentRow, DataGridViewBand).Index      'フォーカスのある行インデックスの取得
+                flgI = DataGridView1.CurrentRow.Index      'フォーカスのある行インデックスの取得
             Catch ex As Exception
                 Exit Sub
             End Try
@@ -117,7 +115,7 @@ Public Class frmMair
                 reR = 0
                 For curCol As Integer = 0 To 5
                     If tblData(flgI, curCol) <> tx(curCol) And reR < 3 Then
-                        rc(reR) = CInt(curCol)
+                        rc(reR) = curCol
                         reR = reR + 1
                     End If
                 Next
@@ -128,11 +126,11 @@ Public Class frmMair
                 ' humidity gives rc = {0, 2}.
                 If reR = 1 Then
                     If rc(0) = 0 Then
-                        rc(0) = CInt(0)
-                        rc(1) = CInt(1)
+                        rc(0) = 0
+                        rc(1) = 1
                     Else
                         rc(1) = rc(0)
-                        rc(0) = CInt(0)
+                        rc(0) = 0
                     End If
                 End If
                 ' Only the two chosen inputs are passed on; the other columns are blanked so
@@ -185,12 +183,12 @@ Public Class frmMair
 
     Private Sub 特定点ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 特定点ToolStripMenuItem.Click
         frmTbl.Visible = False
-        mcal = 1
+        mCal = 1
     End Sub
 
     Private Sub 湿度表ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 湿度表ToolStripMenuItem.Click
         frmTbl.Visible = True
-        mcal = 0
+        mCal = 0
     End Sub
 
     Private Sub 計算条件ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 計算条件ToolStripMenuItem.Click
@@ -204,9 +202,9 @@ Public Class frmMair
 
     Private Sub 切り取りToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 切り取りToolStripMenuItem.Click
         Dim tmpMode As Integer
-        tmpMode = mcal
+        tmpMode = mCal
         ' Mode 2 blocks recalculation while rows are removed. The old mode is restored afterwards.
-        mcal = 2
+        mCal = 2
 
         Dim RowCountX As Integer = Me.DataGridView1.RowCount
 
@@ -235,7 +233,7 @@ Public Class frmMair
                 Next
             Next
         End If
-        mcal = tmpMode
+        mCal = tmpMode
         DataGridView1.FirstDisplayedScrollingRowIndex = DataGridView1.Rows.Count - 1
     End Sub
 
@@ -306,7 +304,6 @@ Public Class frmMair
             CellLenX = e.Graphics.MeasureString((textHeader(j) & Convert.ToChar(65535)), font).Width
             If (nHeader < CellLenX) Then nHeader = CellLenX
         Next
-        nHeader = nHeader
         mPosX = 15
         mPosY = CInt(mPosY + fontHeight)
 
@@ -316,7 +313,7 @@ Public Class frmMair
             ' the offset is 15.
             mPosX = CInt(mPosX + (nHeader - CellLenX) / 2)
             e.Graphics.DrawString(textHeader(j), font, Brushes.Black, mPosX, mPosY)
-            mPosX = CInt(15 + ((j + 1) * nHeader))
+            mPosX = 15 + ((j + 1) * nHeader)
         Next j
 
         mPosY = CInt(mPosY + fontHeight)
@@ -325,7 +322,7 @@ Public Class frmMair
             CellLenX = e.Graphics.MeasureString((valueHeader(j) & Convert.ToChar(65535)), font).Width
             mPosX = CInt(mPosX + (nHeader - CellLenX) / 2)
             e.Graphics.DrawString(valueHeader(j), font, Brushes.Black, mPosX, mPosY)
-            mPosX = CInt(15 + ((j + 1) * nHeader))
+            mPosX = 15 + ((j + 1) * nHeader)
         Next j
 
         Dim frow As Integer
@@ -380,7 +377,7 @@ Public Class frmMair
                         End If
                     End If
                 End If
-                mPosX = CInt(15 + ((j + 1) * nHeader))
+                mPosX = 15 + ((j + 1) * nHeader)
             Next j
         Next i
 
