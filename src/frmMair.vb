@@ -59,16 +59,16 @@ Public Class frmMair
         End With
     End Sub
 
-    Private Sub dataGridView1_RowEnter(ByVal sender As Object, _
+    Private Sub DataGridView1_RowEnter(ByVal sender As Object, _
         ByVal e As DataGridViewCellEventArgs) Handles DataGridView1.RowEnter, DataGridView1.RowLeave
         Dim rc(2) As Integer
         Dim tx(10) As String
         Dim ans(10) As String
 
-        Dim flgI As Integer
+        Dim curRow As Integer
         Dim reR As Integer
-        Dim MsgI1 As String
-        Dim MsgI2 As String
+        Dim mWB As String
+        Dim mDP As String
 
 
         ' Only mode 1 (special points) recalculates. The table menu sets 0, and row deletion sets
@@ -92,7 +92,7 @@ Public Class frmMair
             Dim Msg As String = "OK"
             Try
                 ' CurrentRow can be Nothing; in that case nothing is calculated.
-                flgI = DataGridView1.CurrentRow.Index      'フォーカスのある行インデックスの取得
+                curRow = DataGridView1.CurrentRow.Index      'フォーカスのある行インデックスの取得
             Catch ex As Exception
                 Exit Sub
             End Try
@@ -110,11 +110,11 @@ Public Class frmMair
             ' by comparing each cell with the results stored in tblData, keeping at most three
             ' changed columns. In VB a Nothing cell value compares equal to "", so empty cells
             ' count as blank.
-            If Not DataGridView1.Rows(flgI).Cells(6).Value = "" Then
+            If Not DataGridView1.Rows(curRow).Cells(6).Value = "" Then
                 '' 2022/06/30 空白処理ミスを修正
                 reR = 0
                 For curCol As Integer = 0 To 5
-                    If tblData(flgI, curCol) <> tx(curCol) And reR < 3 Then
+                    If tblData(curRow, curCol) <> tx(curCol) And reR < 3 Then
                         rc(reR) = curCol
                         reR = reR + 1
                     End If
@@ -150,18 +150,18 @@ Public Class frmMair
 
             End If
 
-            MsgI1 = ""
-            MsgI2 = ""
-            Call calMair(tx, ans, MsgI1, MsgI2, Msg)        '計算実行
+            mWB = ""
+            mDP = ""
+            Call calMair(tx, ans, mWB, mDP, Msg)        '計算実行
             ' Msg starts as "OK", so nothing is written back unless calMair leaves it that way.
             If Msg = "OK" Then
                 For curCol As Integer = 0 To 7
                     ' tblData keeps the last results per row, which is what the edit check above
                     ' compares against.
-                    tblData(flgI, curCol) = ans(curCol)
+                    tblData(curRow, curCol) = ans(curCol)
                     ' Wet-bulb (column 1) and dew point (column 4) show in italics when calMair
                     ' reports "ice" for them.
-                    If (curCol = 1 And MsgI1 = "ice") Or (curCol = 4 And MsgI2 = "ice") Then
+                    If (curCol = 1 And mWB = "ice") Or (curCol = 4 And mDP = "ice") Then
                         Me.DataGridView1.CurrentRow.Cells(curCol).Style.Font = New Font("MS UI Gothic", 9, FontStyle.Italic)
                     Else
                         Me.DataGridView1.CurrentRow.Cells(curCol).Style.Font = New Font("MS UI Gothic", 9, FontStyle.Regular)
@@ -210,9 +210,9 @@ Public Class frmMair
 
         ' The last selected row marks where the tblData shift starts; the current row can be any
         ' row of the selection.
-        Dim frgI As Integer = -1
+        Dim lastRow As Integer = -1
         For Each r As DataGridViewRow In Me.DataGridView1.SelectedRows
-            If r.IsNewRow = False And r.Index > frgI Then frgI = r.Index
+            If r.IsNewRow = False And r.Index > lastRow Then lastRow = r.Index
         Next
         Dim rnp As Integer = 0
 
@@ -227,7 +227,7 @@ Public Class frmMair
             ' Stored results move up by rnp rows so tblData indices keep matching grid rows. For
             ' example, rows 4 and 5 deleted of 10 rows before: rows 4..8 take the values of rows
             ' 6..10.
-            For j As Integer = (frgI - rnp) + 1 To ((RowCountX - rnp))
+            For j As Integer = (lastRow - rnp) + 1 To ((RowCountX - rnp))
                 For i As Integer = 0 To 7
                     tblData(j, i) = tblData((j + rnp), i)
                 Next
@@ -264,10 +264,10 @@ Public Class frmMair
 
     End Sub
 
-    Private Sub PrintDoucument1_PrintPage(sender As Object, ByVal e As PrintPageEventArgs) Handles PrintDocument1.PrintPage
+    Private Sub PrintDocument1_PrintPage(sender As Object, ByVal e As PrintPageEventArgs) Handles PrintDocument1.PrintPage
         Const fontSize As Single = 10.5
         Dim font As New Font("ＭＳ 明朝", fontSize, FontStyle.Regular)
-        Dim fontBold As New Font("ＭＳ 明朝", fontSize, FontStyle.Italic)
+        Dim fontItalic As New Font("ＭＳ 明朝", fontSize, FontStyle.Italic)
         Dim fontHeight As Single = font.GetHeight(e.Graphics)
         Dim mPosX, mPosY As Integer
         Dim CellLenX As Integer
@@ -282,8 +282,8 @@ Public Class frmMair
         Dim mHeader As String
         Dim mHMesh As Integer
         Dim textHeader(20), valueHeader(20) As String
-        Dim strScolor As String
-        Dim mFont As String
+        Dim strStyle As String
+        Dim mColor As String
         If (currentPage = 1) Then
             ' 行数からページ数を算出
             nRows = 60
@@ -349,28 +349,28 @@ Public Class frmMair
                 If textHeader(j) <> "" Then
                     ' Colours are matched by their Color.ToString text, so only the named Green
                     ' and Blue set in RowEnter print in colour.
-                    mFont = DataGridView1.Rows(i).Cells(j).Style.ForeColor.ToString
+                    mColor = DataGridView1.Rows(i).Cells(j).Style.ForeColor.ToString
                     Try
-                        strScolor = DataGridView1.Rows(i).Cells(j).Style.Font.Style.ToString
+                        strStyle = DataGridView1.Rows(i).Cells(j).Style.Font.Style.ToString
                     Catch ex As Exception
-                        strScolor = "Regular"
+                        strStyle = "Regular"
                     End Try
-                    If strScolor = "Italic" Then
-                        CellLenX = e.Graphics.MeasureString((textHeader(j) & Convert.ToChar(65535)), fontBold).Width
+                    If strStyle = "Italic" Then
+                        CellLenX = e.Graphics.MeasureString((textHeader(j) & Convert.ToChar(65535)), fontItalic).Width
                         mPosX = CInt(mPosX + (nHeader - CellLenX) / 2)
-                        If mFont = "Color [Green]" Then
-                            e.Graphics.DrawString(textHeader(j), fontBold, Brushes.Green, mPosX, mPosY)
-                        ElseIf mFont = "Color [Blue]" Then
-                            e.Graphics.DrawString(textHeader(j), fontBold, Brushes.Blue, mPosX, mPosY)
+                        If mColor = "Color [Green]" Then
+                            e.Graphics.DrawString(textHeader(j), fontItalic, Brushes.Green, mPosX, mPosY)
+                        ElseIf mColor = "Color [Blue]" Then
+                            e.Graphics.DrawString(textHeader(j), fontItalic, Brushes.Blue, mPosX, mPosY)
                         Else
-                            e.Graphics.DrawString(textHeader(j), fontBold, Brushes.Black, mPosX, mPosY)
+                            e.Graphics.DrawString(textHeader(j), fontItalic, Brushes.Black, mPosX, mPosY)
                         End If
                     Else
                         CellLenX = e.Graphics.MeasureString((textHeader(j) & Convert.ToChar(65535)), font).Width
                         mPosX = CInt(mPosX + (nHeader - CellLenX) / 2)
-                        If mFont = "Color [Green]" Then
+                        If mColor = "Color [Green]" Then
                             e.Graphics.DrawString(textHeader(j), font, Brushes.Green, mPosX, mPosY)
-                        ElseIf mFont = "Color [Blue]" Then
+                        ElseIf mColor = "Color [Blue]" Then
                             e.Graphics.DrawString(textHeader(j), font, Brushes.Blue, mPosX, mPosY)
                         Else
                             e.Graphics.DrawString(textHeader(j), font, Brushes.Black, mPosX, mPosY)
@@ -390,7 +390,7 @@ Public Class frmMair
         End If
         currentPage += 1
         font.Dispose()
-        fontBold.Dispose()
+        fontItalic.Dispose()
 
     End Sub
 

@@ -2,9 +2,9 @@ Public Class frmTbl
     Private Sub btnCalTbl_Click(sender As Object, e As EventArgs) Handles btnCalTbl.Click
         Dim dt(10) As String
         Dim ot(10) As String
-        Dim mode As String
-        Dim mst As String
-        Dim wst As String
+        Dim Msg As String
+        Dim mWB As String
+        Dim mDP As String
         Dim i As Integer
         Dim row As Integer
         Dim maxrow As Integer
@@ -255,21 +255,21 @@ Public Class frmTbl
         ' The fixed value is written once. The varying slot is overwritten on each pass.
         dt(selHindex) = CStr(Hdata)
         Vdata = Vmin
-        mst = ""
-        wst = ""
+        mWB = ""
+        mDP = ""
         Do While (True)
             dt(selVindex) = CStr(Vdata)
             ' This is reset on every pass because calMair can change it. A row whose calculation
             ' fails is left blank.
-            mode = "OK"
-            calMair(dt, ot, mst, wst, mode)
-            If mode = "OK" Then
+            Msg = "OK"
+            calMair(dt, ot, mWB, mDP, Msg)
+            If Msg = "OK" Then
                 For i = 0 To 7
                     tblData(row, i) = ot(i)
-                    ' Italic marks an ice result: column 1 when mst is "ice", column 4 when wst is
+                    ' Italic marks an ice result: column 1 when mWB is "ice", column 4 when mDP is
                     ' "ice".
-                    If (((i = 1) And (mst = "ice")) Or _
-                    ((i = 4) And (wst = "ice"))) Then
+                    If (((i = 1) And (mWB = "ice")) Or _
+                    ((i = 4) And (mDP = "ice"))) Then
                         frmMair.DataGridView1.Rows(row).Cells(i).Style.Font _
                             = New Font("MS UI Gothic", 9, FontStyle.Italic)
                     Else

@@ -691,7 +691,7 @@ Module mdlMair
     ''' </summary>
     Public Sub ccset()
 
-        Dim mMsg As String = "湿り空気"
+        Dim mTitle As String = "湿り空気"
         If frmCcnd.rbtnTUnitC.Checked = True Then
             sTUnit = "℃"
             ' cTUnit is set before Twbi and Tdpi are parsed because both add it. Changing the unit
@@ -704,10 +704,10 @@ Module mdlMair
 
         If frmCcnd.rbtnSprung.Checked = True Then
             mXa = 1
-            mMsg = mMsg & "(スプルングの式)"
+            mTitle = mTitle & "(スプルングの式)"
         Else
             mXa = 0
-            mMsg = mMsg & "(断熱飽和温度)"
+            mTitle = mTitle & "(断熱飽和温度)"
         End If
         Try
             ' If the text does not parse, the previous value (initially 0 K) is kept and a
@@ -721,7 +721,7 @@ Module mdlMair
         Catch ex As Exception
             MessageBox.Show("霜点になる温度の入力値に誤りがあります", "入力エラー")
         End Try
-        frmMair.Text = mMsg
+        frmMair.Text = mTitle
         frmTbl.cmbHData.Items.Clear()
         frmTbl.cmbHData.Items.Add("乾球温度[" & sTUnit & "]")
         frmTbl.cmbHData.Items.Add("湿球温度[" & sTUnit & "]")
