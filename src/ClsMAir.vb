@@ -3,11 +3,6 @@
 ''' assigns to its ByRef parameters, so the caller's variables keep their values.
 ''' </summary>
 Public Class ClsMAir
-    ''' <summary>
-    ''' Only methods that read Patm follow this field. Methods written with the literal 101.325 do
-    ''' not, including FDB_WBsiXa, FWBsw_DBXa, FWBsi_DBXa, FDB_WBswRH, FRH_TX, FXs_DP, FXs_DPi and
-    ''' case 1 of FXa_DBWB, FDB_WBX, FWB_DBXa and FDB_WBRH.
-    ''' </summary>
     Dim Patm As Double = 101.325  '//大気圧 (kPa)
 
     Function FDB_WBswXa(ByRef WBK As Double, ByRef X As Double) As Double
@@ -28,7 +23,7 @@ Public Class ClsMAir
     Function FDB_WBsiRH(ByRef WBK As Double, ByRef RH As Double) As Double
         '  STA 水蒸気分圧
         '  STB 飽和水蒸気分圧
-        Dim STA, STB, STB2, STC, STD, STE, STF, STT, STU, STDBA As Double
+        Dim STA, STB, STB2, STC, STD, STE, STF, STT, STU As Double
         Dim LRH As Double  '//相対湿度の計算下限,下限は、0.01
         If RH > 0.01 Then LRH = RH Else LRH = 0.01
         STA = FPsi_T(WBK)
@@ -51,8 +46,7 @@ Public Class ClsMAir
             STE = (STA - STB2 * Patm * (STT - WBK)) / STB * 100
             STU = STD / (STF - STE)
         Loop Until Math.Abs(STF - RH) / LRH < 0.00001
-        STDBA = STT
-        Return STDBA
+        Return STT
     End Function
     Function FDB_WBtwXa(ByRef WBK As Double, ByRef X As Double) As Double
         Dim STT, STA, STB, STB2, STDBA As Double
@@ -84,9 +78,9 @@ Public Class ClsMAir
 
         '標準大気圧時には、以下のようにする
         '（下の値は、X＞0.0と仮定）
-        STDBA = X * 101.325 / (0.62198 + X)
+        STDBA = X * Patm / (0.62198 + X)
         STB2 = 0.000583
-        STT = (FPsi_T(WBK) - STDBA) / (STB2 * 101.325) + WBK
+        STT = (FPsi_T(WBK) - STDBA) / (STB2 * Patm) + WBK
         '   STDBA 湿り空気の水蒸気分圧
         '   STB2 係数　ドライカウントバルブを使用した時の測定値。
         '   STT   返り値
@@ -243,8 +237,7 @@ Public Class ClsMAir
         STB2 = WBK - 273.15
         STA = 4.186 * STB2  '//kjに合っている
         STC = FXs_T(WBK)
-        FXa_DBWBtw = STC - (1.005 + 1.846 * STC) * (STDBA - STB2) / (2501.0 + 1.846 * STDBA - STA)
-        Return FXa_DBWBtw
+        Return STC - (1.005 + 1.846 * STC) * (STDBA - STB2) / (2501.0 + 1.846 * STDBA - STA)
     End Function
     Function FXa_DBWBti(ByRef DBK As Double, ByRef WBK As Double) As Double
         Dim STA, STC, STB2, STDBA As Double
@@ -255,8 +248,7 @@ Public Class ClsMAir
         STB2 = WBK - 273.15
         STA = 2.093 * STB2 - 333.5  '//kjに合っている
         STC = FXs_T(WBK)
-        FXa_DBWBti = STC - (1.005 + 1.846 * STC) * (STDBA - STB2) / (2501.0 + 1.846 * STDBA - STA)
-        Return FXa_DBWBti
+        Return STC - (1.005 + 1.846 * STC) * (STDBA - STB2) / (2501.0 + 1.846 * STDBA - STA)
     End Function
     Function FXa_DBWBsw(ByRef DBK As Double, ByRef WBK As Double) As Double
         Dim STA, STB, STD As Double
@@ -268,8 +260,7 @@ Public Class ClsMAir
         ' Psychrometer relation: Pw = Ps(Tw) − 0.000662·Patm·(T − Tw). A dry bulb equal to the wet
         ' bulb gives the saturation pressure.
         STA = STD - STB * Patm * (DBK - WBK)  '//水蒸気分圧(kPa)
-        FXa_DBWBsw = 0.62198 * STA / (Patm - STA)
-        Return FXa_DBWBsw
+        Return 0.62198 * STA / (Patm - STA)
     End Function
     Function FXa_DBWBsi(ByRef DBK As Double, ByRef WBK As Double) As Double
         Dim STA, STB, STD As Double
@@ -279,8 +270,7 @@ Public Class ClsMAir
         'FPsi_T：氷面飽和水蒸気分圧 kPa  DBT(K)
         STB = 0.000583  '// 係数　ドライカウントバルブを使用した時の測定値。
         STA = STD - STB * Patm * (DBK - WBK)  '//水蒸気分圧(kPa)
-        FXa_DBWBsi = 0.62198 * STA / (Patm - STA)
-        Return FXa_DBWBsi
+        Return 0.62198 * STA / (Patm - STA)
     End Function
     Function FXa_DBRH(ByRef DBK As Double, ByRef RH As Double) As Double
         Dim STA, STB As Double
@@ -356,7 +346,7 @@ Public Class ClsMAir
     Function FWBtw_DBXa(ByRef DBK As Double, ByRef X As Double) As Double
         'DBTとXaを与えてWBTを求める
 
-        Dim STA, STB, STB2, STC, STD, STE, STF, STU, LXa As Double
+        Dim STA, STB, STC, STD, STE, STF, STU, LXa As Double
         ' LXa floors the divisor of the relative tolerance at 1e-5. X = 0 then stops at an
         ' absolute error of 1e-10 kg/kgDA instead of dividing by zero.
         If X > 0.00001 Then LXa = X Else LXa = 0.00001
@@ -383,7 +373,7 @@ Public Class ClsMAir
         Return STB
     End Function
     Function FWBti_DBXa(ByRef DBK As Double, ByRef X As Double) As Double
-        Dim STA, STB, STB2, STC, STD, STE, STF, STU, LXa As Double
+        Dim STA, STB, STC, STD, STE, STF, STU, LXa As Double
         If X > 0.00001 Then LXa = X Else LXa = 0.00001
 
         STF = FXs_T(DBK)
@@ -406,19 +396,19 @@ Public Class ClsMAir
         Return STB
     End Function
     Function FWBsw_DBXa(ByRef DBK As Double, ByRef X As Double) As Double
-        Dim STA, STB, STB2, STC, STD, STE, STF, STU, STW, LXa As Double
+        Dim STA, STB, STB2, STC, STD, STE, STU, STW, LXa As Double
         If X > 0.00001 Then LXa = X Else LXa = 0.00001
 
         ' Saturated air has wet bulb = dry bulb, so (DBK, Xs(DBK)) is the first secant point.
         STA = FPs_T(DBK)
-        STC = 0.62198 * STA / (101.325 - STA)
+        STC = 0.62198 * STA / (Patm - STA)
 
         STB = 2.5733143E-09 * DBK ^ 5 - 3.6968429E-06 * DBK ^ 4 + 0.0020953733 * DBK ^ 3 - 0.58477299 * DBK ^ 2 + 80.361559 * DBK - 4353.8847
         STB2 = 0.000662
         STW = DBK - STB
         STA = FPs_T(STW)
-        STE = STA - STB2 * 101.325 * (DBK - STW)
-        STD = 0.62198 * STE / (101.325 - STE)
+        STE = STA - STB2 * Patm * (DBK - STW)
+        STD = 0.62198 * STE / (Patm - STE)
 
         STU = -STB / (STD - STC)
         Do
@@ -426,26 +416,26 @@ Public Class ClsMAir
             STC = STD
             STW = STB + STW
             STA = FPs_T(STW)
-            STE = STA - STB2 * 101.325 * (DBK - STW)
-            STD = 0.62198 * STE / (101.325 - STE)
+            STE = STA - STB2 * Patm * (DBK - STW)
+            STD = 0.62198 * STE / (Patm - STE)
             STU = STB / (STD - STC)
         Loop Until Math.Abs(STD - X) / LXa < 0.0001
 
         Return STW
     End Function
     Function FWBsi_DBXa(ByRef DBK As Double, ByRef X As Double) As Double
-        Dim STA, STB, STB2, STC, STD, STE, STF, STU, STW, LXa As Double
+        Dim STA, STB, STB2, STC, STD, STE, STU, STW, LXa As Double
         If X > 0.00001 Then LXa = X Else LXa = 0.00001
 
         STA = FPsi_T(DBK)
-        STC = 0.62198 * STA / (101.325 - STA)
+        STC = 0.62198 * STA / (Patm - STA)
 
         STB = -2.6685705E-07 * DBK ^ 4 + 0.00028419647 * DBK ^ 3 - 0.11142228 * DBK ^ 2 + 19.153875 * DBK - 1222.1027
         STB2 = 0.000583
         STW = DBK - STB
         STA = FPsi_T(STW)
-        STE = STA - STB2 * 101.325 * (DBK - STW)
-        STD = 0.62198 * STE / (101.325 - STE)
+        STE = STA - STB2 * Patm * (DBK - STW)
+        STD = 0.62198 * STE / (Patm - STE)
 
         STU = STB / (STD - STC)
         Do
@@ -453,8 +443,8 @@ Public Class ClsMAir
             STC = STD
             STW = STB + STW
             STA = FPsi_T(STW)
-            STE = STA - STB2 * 101.325 * (DBK - STW)
-            STD = 0.62198 * STE / (101.325 - STE)
+            STE = STA - STB2 * Patm * (DBK - STW)
+            STD = 0.62198 * STE / (Patm - STE)
             STU = STB / (STD - STC)
         Loop Until Math.Abs(STD - X) / LXa < 0.0001
 
@@ -548,7 +538,7 @@ Public Class ClsMAir
         STG = 100
         STE = STW + STB2
 
-        STD = STF - STB * 101.325 * (STE - WBK)
+        STD = STF - STB * Patm * (STE - WBK)
         STA = FPs_T(STE)
         STC = STD / STA * 100
 
@@ -559,7 +549,7 @@ Public Class ClsMAir
             STG = STC
             STE = STB2 + STE
 
-            STD = STF - STB * 101.325 * (STE - WBK)
+            STD = STF - STB * Patm * (STE - WBK)
             STA = FPs_T(STE)
             STC = STD / STA * 100
 
@@ -578,7 +568,7 @@ Public Class ClsMAir
                       ByRef nWB As String) As Double
         'DBTとWBTを与えるとkXaが求まる
 
-        Dim STA, STB, STB2, STC As Double
+        Dim STA, STB2, STC As Double
         Select Case iXA
             Case 0
                 Dim Dtc As Double = DBK - 273.15
@@ -601,8 +591,8 @@ Public Class ClsMAir
                     STA = FPs_T(WBK)
                     STB2 = 0.000662
                 End If
-                STC = STA - STB2 * 101.325 * (DBK - WBK)
-                Return 0.62198 * STC / (101.325 - STC)
+                STC = STA - STB2 * Patm * (DBK - WBK)
+                Return 0.62198 * STC / (Patm - STC)
             Case Else
                 Return -999
         End Select
@@ -618,7 +608,7 @@ Public Class ClsMAir
         Dim STA As Double
         STA = FPs_T(TK)
         'FPs_T：飽和水蒸気分圧 kPa  DBT(K)
-        Return 101.325 * X / (0.62198 + X) / STA * 100
+        Return Patm * X / (0.62198 + X) / STA * 100
     End Function
 
     Function FWB_DBXa(ByRef DBK As Double, ByRef X As Double, ByRef iXA As Integer,
@@ -626,7 +616,7 @@ Public Class ClsMAir
 
         'DBTとXaを与えてWBTを求める
 
-        Dim STA, STB, STB2, STC, STD, STE, STF, STG, STWt, STW, LXa As Double
+        Dim STA, STB, STB2, STC, STD, STE, STF, STG, STW, LXa As Double
         If X > 0.00001 Then LXa = X Else LXa = 0.00001
 
         Select Case iXA
@@ -697,19 +687,19 @@ Public Class ClsMAir
                     ' 0.059072475 equals 0.000583 × 101.325, the ice psychrometer term at standard
                     ' pressure. So STD is the X that gives a 0 °C wet bulb over ice.
                     STE = STA - 0.059072475 * (DBK - STC)
-                    STD = 0.62198 * STE / (101.325 - STE)
+                    STD = 0.62198 * STE / (Patm - STE)
                 End If
                 If (DBK <= 273.15 Or STD >= X) And nWB = "ice" Then
 
                     STA = FPsi_T(DBK)
-                    STD = 0.62198 * STA / (101.325 - STA)
+                    STD = 0.62198 * STA / (Patm - STA)
 
                     STB = -2.6685705E-07 * DBK ^ 4 + 0.00028419647 * DBK ^ 3 - 0.11142228 * DBK ^ 2 + 19.153875 * DBK - 1222.1027
                     STB2 = 0.000583
                     STE = DBK - STB
                     STA = FPsi_T(STE)
-                    STF = STA - STB2 * 101.325 * (DBK - STE)
-                    STG = 0.62198 * STF / (101.325 - STF)
+                    STF = STA - STB2 * Patm * (DBK - STE)
+                    STG = 0.62198 * STF / (Patm - STF)
 
                     STW = STB / (STG - STD)
                     Do
@@ -717,22 +707,22 @@ Public Class ClsMAir
                         STD = STG
                         STE = STB + STE
                         STA = FPsi_T(STE)
-                        STF = STA - STB2 * 101.325 * (DBK - STE)
-                        STG = 0.62198 * STF / (101.325 - STF)
+                        STF = STA - STB2 * Patm * (DBK - STE)
+                        STG = 0.62198 * STF / (Patm - STF)
                         STW = STB / (STG - STD)
                     Loop Until Math.Abs(STG - X) / LXa < 0.0001
 
                 Else
 
                     STA = FPs_T(DBK)
-                    STD = 0.62198 * STA / (101.325 - STA)
+                    STD = 0.62198 * STA / (Patm - STA)
 
                     STB = 2.5733143E-09 * DBK ^ 5 - 3.6968429E-06 * DBK ^ 4 + 0.0020953733 * DBK ^ 3 - 0.58477299 * DBK ^ 2 + 80.361559 * DBK - 4353.8847
                     STB2 = 0.000662
                     STE = DBK - STB
                     STA = FPs_T(STE)
-                    STF = STA - STB2 * 101.325 * (DBK - STE)
-                    STG = 0.62198 * STF / (101.325 - STF)
+                    STF = STA - STB2 * Patm * (DBK - STE)
+                    STG = 0.62198 * STF / (Patm - STF)
 
                     STW = -STB / (STG - STD)
                     Do
@@ -740,8 +730,8 @@ Public Class ClsMAir
                         STD = STG
                         STE = STB + STE
                         STA = FPs_T(STE)
-                        STF = STA - STB2 * 101.325 * (DBK - STE)
-                        STG = 0.62198 * STF / (101.325 - STF)
+                        STF = STA - STB2 * Patm * (DBK - STE)
+                        STG = 0.62198 * STF / (Patm - STF)
                         STW = STB / (STG - STD)
                     Loop Until Math.Abs(STG - X) / LXa < 0.0001
 
@@ -753,19 +743,16 @@ Public Class ClsMAir
         Return STE
     End Function
     Function FXs_DP(ByRef DPK As Double) As Double
-        ' The FPs_T formula is written out here, then X is taken at 101.325 kPa, so changes to
-        ' FPs_T or Patm do not reach this method. DPK ≤ 0 returns 0 kg/kgDA.
+        ' DPK ≤ 0 returns 0 kg/kgDA.
         If DPK <= 0.0 Then Return 0D
-        Dim STA As Double = DPK
-        Dim STB As Double = Math.Exp(-5800.2206 / STA - 5.516256 + -0.048640239 * STA + 0.000041764768 * STA ^ 2 + -0.000000014452093 * STA ^ 3 + 6.5459673 * Math.Log(STA))
-        Return 0.62198 * STB / (101.325 - STB)
+        Dim STB As Double = FPs_T(DPK)
+        Return 0.62198 * STB / (Patm - STB)
     End Function
     Function FXs_DPi(ByRef DPK As Double) As Double
-        ' The FPsi_T formula is written out here; DPK ≤ 0 returns 0 kg/kgDA.
+        ' DPK ≤ 0 returns 0 kg/kgDA.
         If DPK <= 0.0 Then Return 0D
-        Dim STA As Double = DPK
-        Dim STB As Double = Math.Exp(-5674.5359 / STA - 0.51523058 + -0.009677843 * STA + 0.00000062215701 * STA ^ 2 + 0.0000000020747825 * STA ^ 3 + -0.0000000000009484024 * STA ^ 4 + 4.1635019 * Math.Log(STA))
-        Return 0.62198 * STB / (101.325 - STB)
+        Dim STB As Double = FPsi_T(DPK)
+        Return 0.62198 * STB / (Patm - STB)
     End Function
 
     Function FH_DBX(ByRef DBK As Double, ByRef X As Double) As Double
@@ -787,7 +774,7 @@ Public Class ClsMAir
     Function FDB_WBX(ByRef WBK As Double, ByRef X As Double, ByRef iXA As Integer,
         ByRef nWB As String) As Double
 
-        Dim STA, STB, STB2, STC, STD As Double
+        Dim STA, STB2, STC, STD As Double
         Select Case iXA
             Case 0
                 Dim Dtw As Double = WBK - 273.15
@@ -807,7 +794,7 @@ Public Class ClsMAir
                 Return (2501.0 + STA * Dtw - STE) / (STA - 1.846) + 273.15
 
             Case 1
-                STC = X * 101.325 / (0.62198 + X)
+                STC = X * Patm / (0.62198 + X)
                 If WBK > 273.15 Or nWB <> "ice" Then
                     STB2 = 0.000662
                     STD = FPs_T(WBK)
@@ -815,9 +802,9 @@ Public Class ClsMAir
                     STB2 = 0.000583
                     STD = FPsi_T(WBK)
                 End If
-                ' This is the inverse of FXa_DBWB case 1: T = Tw + (Ps(Tw) − Pw)/(A·101.325). When
+                ' This is the inverse of FXa_DBWB case 1: T = Tw + (Ps(Tw) − Pw)/(A·Patm). When
                 ' Pw equals Ps(Tw), T = Tw, which is saturated air.
-                Return (STD - STC) / (STB2 * 101.325) + WBK
+                Return (STD - STC) / (STB2 * Patm) + WBK
 
             Case Else
                 Return -999
@@ -877,7 +864,7 @@ Public Class ClsMAir
     Function FDB_WBRH(ByRef WBK As Double, ByRef RH As Double, ByRef iXA As Integer,
        ByRef nWB As String) As Double
 
-        Dim STA, STB, STB2, STC, STD, STE, STF, STG, STO, STU, STW, LRH As Double
+        Dim STA, STB, STB2, STC, STD, STE, STF, STG, STU, STW, LRH As Double
 
         ' LRH floors the divisor of the relative tolerance at 0.01. An RH of 0 then stops at an
         ' absolute error of 1e-7 % instead of dividing by zero.
@@ -950,13 +937,13 @@ Public Class ClsMAir
                     ' Over ice the first point is not 100 %. At DB = WB the vapour pressure is
                     ' FPsi_T(WBK), but RH is taken against water saturation FPs_T, so STU =
                     ' FPsi_T/FPs_T × 100.
-                    STU = (STA - STB * 101.325 * (STW - WBK)) / STD * 100.0
+                    STU = (STA - STB * Patm * (STW - WBK)) / STD * 100.0
                 End If
 
 
                 STF = STW + STB2
                 STD = FPs_T(STF)
-                STG = (STA - STB * 101.325 * (STF - WBK)) / STD * 100.0  '//RHにしないとだめ
+                STG = (STA - STB * Patm * (STF - WBK)) / STD * 100.0  '//RHにしないとだめ
 
                 STW = STB2 / (STG - STU)
 
@@ -967,7 +954,7 @@ Public Class ClsMAir
 
                     STF = STB2 + STF
                     STD = FPs_T(STF)
-                    STG = (STA - STB * 101.325 * (STF - WBK)) / STD * 100.0
+                    STG = (STA - STB * Patm * (STF - WBK)) / STD * 100.0
                     STW = STB2 / (STU - STG)
                 Loop Until Math.Abs(STU - RH) / LRH < 0.00001
 
@@ -991,7 +978,7 @@ Public Class ClsMAir
 
         'Hを与えた時, RHから求めたHの数値となるKを求める
 
-        Dim STA, STB, STD, STG, STH, STK, STC, STE, STJ, LRH As Double
+        Dim STA, STB, STG, STH, STE, STJ, LRH As Double
         Dim iFlag As Double
 
         'KからRHを求める場合、最初にA<RHであるとKはAより小さくなる
