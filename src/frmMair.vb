@@ -272,8 +272,6 @@ Public Class frmMair
         Dim mPosX, mPosY As Integer
         Dim CellLenX As Integer
         Dim nHeader As Integer
-        Static crow As Integer = 0
-        Static rowPages As Integer = 1
         Static nRows As Integer = 0
         Dim mRectangle As Rectangle = e.MarginBounds
         Dim strRow As Integer = mRectangle.Y

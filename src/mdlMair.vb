@@ -1,5 +1,4 @@
 #Disable Warning BC42105 ' 関数はすべてのコード パスで値を返しません。
-#Disable Warning BC42105 ' 関数はすべてのコード パスで値を返しません。
 ''' <summary>
 ''' Shared state for the calculation. Every temperature held here is in kelvin; cTUnit is added on
 ''' input and subtracted on output to move between kelvin and the unit the user chose.
@@ -137,7 +136,7 @@ Module mdlMair
             Try
                 RH = inDATA(2)
                 ' Inclusive range 0 to 100 percent.
-                If RH <= 100 And RH >= 0 Then
+                If RH <= RHmax And RH >= RHmin Then
                     nCal = nCal & "RH"
                 Else
                     mMsg = "相対湿度は0～100の範囲で入力してください"
@@ -751,5 +750,4 @@ Module mdlMair
     End Sub
 
 End Module
-#Enable Warning BC42105 ' 関数はすべてのコード パスで値を返しません。
 #Enable Warning BC42105 ' 関数はすべてのコード パスで値を返しません。
